@@ -144,9 +144,9 @@ Partial Public Class Theater_ViewSurgeryApprovalStatus
     '''<remarks>
     '''Auto-generated property.
     '''</remarks>
-    Protected ReadOnly Property ApplicationInstance() As Global.ASP.global_asax
+    Protected ReadOnly Property ApplicationInstance() As Global.global_asax
         Get
-            Return CType(Me.Context.ApplicationInstance,Global.ASP.global_asax)
+            Return CType(Me.Context.ApplicationInstance,Global.global_asax)
         End Get
     End Property
 End Class
