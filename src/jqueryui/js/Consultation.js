@@ -1,0 +1,3 @@
+function ShowError(title, message) {
+    alert(title + ': ' + message);
+}
