@@ -15,7 +15,7 @@ fi
 su postgres -c "$pgbin/pg_ctl -D $run/pgdata -o '-h 127.0.0.1 -p 5433 -k $run' -l $run/pg.log -w restart" > /dev/null 2>&1
 psql -h 127.0.0.1 -p 5433 -U postgres -tc "SELECT 1 FROM pg_database WHERE datname = 'theatre'" | grep -q 1 ||
     psql -h 127.0.0.1 -p 5433 -U postgres -qc "CREATE DATABASE theatre"
-psql -h 127.0.0.1 -p 5433 -U postgres -d theatre -q -f src/App_Data/schema.sql
+PGOPTIONS=--client-min-messages=warning psql -h 127.0.0.1 -p 5433 -U postgres -d theatre -q -f src/App_Data/schema.sql
 
 pkill -f fastcgi-mono-server4 || true
 PATH=$root/stubs:$PATH MONO_IOMAP=all nohup fastcgi-mono-server4 /applications=/:$root/src /socket=tcp:127.0.0.1:9005 > $run/fastcgi.log 2>&1 &
