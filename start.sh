@@ -41,4 +41,5 @@ http {
 CONF
 [ -f $run/nginx.pid ] && nginx -c $run/nginx.conf -s stop 2>/dev/null && sleep 1 || true
 nginx -c $run/nginx.conf
+for i in $(seq 60); do curl -sf -o /dev/null http://127.0.0.1:8080/jqueryui/js/Consultation.js && break; sleep 1; done
 echo "http://127.0.0.1:8080/Theatre/TheaterViewSurgeryApprovalStatus.aspx?tbSlno=1"
